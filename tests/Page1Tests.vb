@@ -26,8 +26,9 @@ Public Class Page1Tests
         failure?.Throw()
     End Sub
 
-    ''' <summary>Sends a press and release of the left button at (x, y) to the control.</summary>
+    ''' <summary>Puts the pointer at (x, y) in the control and sends it a left button press and release.</summary>
     Private Shared Sub Click(control As SWF.Control, x As Integer, y As Integer)
+        SWF.Cursor.Position = control.PointToScreen(New Point(x, y))
         Dim wndProc = GetType(SWF.Control).GetMethod("WndProc", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)
         For Each message In {&H201, &H202} ' WM_LBUTTONDOWN, WM_LBUTTONUP
             wndProc.Invoke(control, {SWF.Message.Create(control.Handle, message, New IntPtr(If(message = &H201, 1, 0)), New IntPtr(y << 16 Or x))})
