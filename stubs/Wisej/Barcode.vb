@@ -1,6 +1,5 @@
 ' Stand-in for the Wisej framework's Barcode extension (Wisej.Web.Ext.Barcode), which no package
 ' registry serves; ZXing.Net encodes and draws the code.
-Imports SWF = System.Windows.Forms
 Imports ZXing
 
 Namespace Web.Ext.Barcode
@@ -38,8 +37,7 @@ Namespace Web.Ext.Barcode
                     g.DrawImage(bars, ClientRectangle)
                 End Using
             Catch ex As Exception
-                SWF.TextRenderer.DrawText(g, ex.Message, Font, ClientRectangle, ForeColor,
-                                          SWF.TextFormatFlags.VerticalCenter Or SWF.TextFormatFlags.WordBreak)
+                DrawText(g, ex.Message)
             End Try
         End Sub
     End Class

@@ -171,7 +171,11 @@ Namespace Web
 
         ''' <summary>Draws what the control shows over its BackColor: its Text.</summary>
         Protected Overridable Sub PaintContent(g As Graphics)
-            SWF.TextRenderer.DrawText(g, Text, Font, ClientRectangle, ForeColor,
+            DrawText(g, Text)
+        End Sub
+
+        Protected Sub DrawText(g As Graphics, shown As String)
+            SWF.TextRenderer.DrawText(g, shown, Font, ClientRectangle, ForeColor,
                                       SWF.TextFormatFlags.VerticalCenter Or SWF.TextFormatFlags.WordBreak)
         End Sub
 
