@@ -140,7 +140,7 @@ Public Class Page1
         cBarcode1.Size = New Size(200, 200)
         cBarcode1.BackColor = Color.WhiteSmoke
         cBarcode1.BarcodeType = Ext.Barcode.BarcodeType.UPC_A
-        cBarcode1.Text = "1234567890"
+        cBarcode1.Text = "12345678901"
         Designer.Controls.Add(cBarcode1)
         AddHandler cBarcode1.LocationChanged, AddressOf Event_LocationChanged
         AddHandler cBarcode1.SizeChanged, AddressOf Event_SizeChanged
@@ -193,7 +193,7 @@ Public Class Page1
             ' columns by 112 rows, about 29,000 one-pixel fills on every paint.
             For x As Integer = -1 To Designer.Width Step intdimension
                 For y As Integer = -1 To Designer.Height Step intdimension
-                    e.Graphics.FillRectangle(New SolidBrush(Color.Gray), x, y, 1, 1)
+                    e.Graphics.FillRectangle(Brushes.Gray, x, y, 1, 1)
                 Next
             Next
 

@@ -43,6 +43,11 @@ Public Class Page1Tests
                                      "Barcode 400,550", "WebBrowser 700,50"},
                                     page.Designer.Controls.Cast(Of SWF.Control).Select(Function(c) $"{c.GetType().Name} {c.Left},{c.Top}"))
                        Assert.Equal({"", "", ""}, {page.SizeStatus.Text, page.LocationStatus.Text, page.MouseClickStatus.Text})
+                       Dim barcode = page.Designer.Controls(8)
+                       Using surface As New Bitmap(barcode.Width, barcode.Height)
+                           barcode.DrawToBitmap(surface, barcode.ClientRectangle)
+                           Assert.Contains(Color.Black.ToArgb(), Enumerable.Range(0, barcode.Width).Select(Function(x) surface.GetPixel(x, 20).ToArgb()))
+                       End Using
                    End Sub)
     End Sub
 
